@@ -88,4 +88,16 @@ Public Class FormTests
             Assert.False(Find(form, "WebBrowser1").Visible)
         End Using
     End Sub
+
+    <Theory>
+    <InlineData("OK_Button", DialogResult.OK)>
+    <InlineData("Cancel_Button", DialogResult.Cancel)>
+    Public Sub GeneratePageButtonsReturnTheirResult(button As String, result As DialogResult)
+        Using form As New FormGeneratePage()
+            form.Show()
+            CType(Find(form, button), Button).PerformClick()
+            Assert.Equal(result, form.DialogResult)
+            Assert.False(form.Visible)
+        End Using
+    End Sub
 End Class
