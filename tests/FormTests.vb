@@ -58,7 +58,7 @@ Public Class FormTests
             AddHandler form.DocumentCompleted, Sub(sender, e) document = e.Document
             form.Show()
             Pump(Function() document IsNot Nothing)
-            Assert.Equal({"one.html", "two.html"}, document.DocumentNode.Descendants("a").Select(Function(a) a.GetAttributeValue("href", "")))
+            Assert.Equal({"one.html", "two.html"}, GetElementsByTagName(document.DocumentNode, "a").Select(Function(a) a.GetAttributeValue("href", "")))
             Assert.True(Find(form, "WebBrowser1").Visible)
             Assert.False(Find(form, "lblLoading").Visible)
         End Using
