@@ -11,11 +11,10 @@ Public Class HelperTests
     End Sub
 
     <Fact>
-    Public Sub GetElementsByNameMatchesNodeNamesAsGivenNotNameAttributes()
-        Dim root = Parse("<DIV><INPUT name='q'></DIV>")
-        Assert.Single(GetElementsByName(root, "input"))
-        Assert.Empty(GetElementsByName(root, "INPUT"))
-        Assert.Empty(GetElementsByName(root, "q"))
+    Public Sub GetElementsByNameMatchesNameAttributesNotTagNames()
+        Dim root = Parse("<div><input name='q'></div>")
+        Assert.Single(GetElementsByName(root, "q"))
+        Assert.Empty(GetElementsByName(root, "input"))
     End Sub
 
     <Fact>
