@@ -14,9 +14,6 @@ Public Module LoadingHelper
     Private Class LoadingInstance
         Implements IDisposable
 
-        Public Sub New()
-        End Sub
-
         ''' <summary>
         ''' Call this exactly once per StartLoading. Each call releases a slot, and an extra release
         ''' would let two loads run together.
